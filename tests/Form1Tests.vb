@@ -1,5 +1,3 @@
-Imports GMC_To_radmon
-
 ' Jobs 4 to 6 in Form1's own handlers, in-process. Form1_Load ends the process without the
 ' config file in the current folder, so each test runs in a folder that holds one.
 Public Class Form1Tests

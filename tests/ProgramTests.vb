@@ -89,7 +89,7 @@ Public Class ProgramTests
     <Fact>
     Public Sub FirstStartWritesTheConfigTemplateWithEverySetting()
         Dim config As XDocument = FirstStart()
-        Dim settings As Type = GetType(GMC_To_radmon.Form1).Assembly.GetType("GMC_To_radmon.My.MySettings")
+        Dim settings As Type = GetType(Form1).Assembly.GetType("GMC_To_radmon.My.MySettings")
         For Each setting As Reflection.PropertyInfo In settings.GetProperties().Where(Function(p) p.IsDefined(GetType(Configuration.SettingAttribute), True))
             Dim group As String = If(setting.IsDefined(GetType(Configuration.UserScopedSettingAttribute), True), "userSettings", "applicationSettings")
             Assert.Single(config.Root.Element(group).Element("GMC_To_radmon.My.MySettings").Elements("setting").Where(Function(s) s.@name = setting.Name))
