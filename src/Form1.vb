@@ -53,6 +53,7 @@ Public Class Form1
             TextBoxGMC.Text = My.Computer.FileSystem.ReadAllText("Debug_gmc.txt")
             TextBoxGMC.Text = TextBoxGMC.Text.Replace(vbNewLine, "")
             TextBoxPosCPM.Text = TextBoxGMC.Text.IndexOf("CPM")
+            If TextBoxPosCPM.Text = -1 Then Err.Raise(5, , "No CPM in the GMC page")
             TextBoxCPM.Text = TextBoxGMC.Text.Substring(TextBoxPosCPM.Text + 6, 15)
             TextBoxCPM.Text = Val(TextBoxCPM.Text)
             If TextBoxCPM.Text <> 0 Then
@@ -61,7 +62,7 @@ Public Class Form1
                     My.Computer.FileSystem.DeleteFile("Debug.txt")
                 End If
 
-                If Me.Visible = True Then My.Computer.Network.DownloadFile("http://www.radmon.org/radmon.php?function=submit" & "&user=" & My.Settings.radmonUser & "&password=" & My.Settings.radmonPass & "&value=" & TextBoxCPM.Text & "&unit=CPM", "Debug.txt")
+                If Me.Visible = True Then My.Computer.Network.DownloadFile("http://www.radmon.org/radmon.php?function=submit" & "&user=" & Uri.EscapeDataString(My.Settings.radmonUser) & "&password=" & Uri.EscapeDataString(My.Settings.radmonPass) & "&value=" & TextBoxCPM.Text & "&unit=CPM", "Debug.txt")
 
                 TextBoxSettings.Text = "radmonUser: " & My.Settings.radmonUser & vbNewLine
                 TextBoxSettings.Text = TextBoxSettings.Text & "radmonPass: " & My.Settings.radmonPass & vbNewLine
@@ -81,8 +82,9 @@ Public Class Form1
                 TextBoxHeure.Text = D & "  " & H & M
             End If
         End If
+        Exit Sub
 er:
-        Resume Next
+        TextBoxDebugRadmon.Text = Err.Description
     End Sub
 
     Private Sub TimerChrono_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerChrono.Tick

@@ -1,5 +1,6 @@
-' Jobs 4 to 6 in Form1's own handlers, in-process. Form1_Load ends the process without the
-' config file in the current folder, so each test runs in a folder that holds one.
+' Jobs 4 to 6, and a failed download in job 2, in Form1's own handlers, in-process. Form1_Load
+' ends the process without the config file in the current folder, so each test runs in a folder
+' that holds one.
 Public Class Form1Tests
     Implements IDisposable
 
@@ -10,6 +11,7 @@ Public Class Form1Tests
         Directory.CreateDirectory(folder)
         File.WriteAllText(Path.Combine(folder, "GMC To Radmon 1.2.exe.config"), "")
         Environment.CurrentDirectory = folder
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 1) ' nothing listens there: every download fails
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -22,6 +24,13 @@ Public Class Form1Tests
         form.Show()
         Return form
     End Function
+
+    <Fact>
+    Public Sub AFailedDownloadIsShownAsAnError()
+        Using form As Form1 = Shown()
+            Assert.NotEqual("", form.Controls("TextBoxDebugRadmon").Text)
+        End Using
+    End Sub
 
     <Fact>
     Public Sub ClickingTheInfoBoxSwitchesBetweenCompactAndDebugSize()

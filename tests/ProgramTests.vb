@@ -1,5 +1,6 @@
 ' Jobs 1 to 3 through the built program, started as a user starts it from its own folder,
-' with the stand-in for the GMC map server and radmon (stubs/) as its http_proxy.
+' with the stand-in for the GMC map server and radmon (stubs/) as its http_proxy. The radmon
+' password holds an ampersand, which the submission must escape.
 Public Class ProgramTests
     Implements IDisposable
 
@@ -18,7 +19,7 @@ Public Class ProgramTests
         free.Start()
         port = CType(free.LocalEndpoint, Net.IPEndPoint).Port
         free.Stop()
-        Dim stub As Process = Start("""" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GmcRadmonStub.exe") & """ " & port & " alice:secret")
+        Dim stub As Process = Start("""" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GmcRadmonStub.exe") & """ " & port & " alice:s&cret")
         AddHandler stub.OutputDataReceived, Sub(sender, e)
                                                 SyncLock stubLines
                                                     stubLines.Add(e.Data)
@@ -71,7 +72,7 @@ Public Class ProgramTests
     ' Fills in the template as a user does and starts the program with it.
     Private Sub StartFilledIn(ByVal interval As Integer)
         Dim config As XDocument = FirstStart()
-        Dim values As New Dictionary(Of String, String) From {{"radmonUser", "alice"}, {"radmonPass", "secret"}, {"gmcID", "4711"}, {"updateInterval", interval.ToString()}}
+        Dim values As New Dictionary(Of String, String) From {{"radmonUser", "alice"}, {"radmonPass", "s&cret"}, {"gmcID", "4711"}, {"updateInterval", interval.ToString()}}
         For Each setting As XElement In config.Descendants("setting").Where(Function(s) values.ContainsKey(s.@name))
             setting.Element("value").Value = values(setting.@name)
         Next
