@@ -1,6 +1,6 @@
-' Jobs 4 to 6, and a failed download in job 2, in Form1's own handlers, in-process. Form1_Load
-' ends the process without the config file in the current folder, so each test runs in a folder
-' that holds one.
+' The debug view, the kept window position, About and a failed download, in Form1's own handlers,
+' in-process. Form1_Load ends the process without the config file in the current folder, so each
+' test runs in a folder that holds one.
 Public Class Form1Tests
     Implements IDisposable
 

@@ -1,6 +1,6 @@
-' Jobs 1 to 3 through the built program, started as a user starts it from its own folder,
-' with the stand-in for the GMC map server and radmon (stubs/) as its http_proxy. The radmon
-' password holds an ampersand, which the submission must escape.
+' The first start, a filled-in start and the countdown through the built program, started as a
+' user starts it from its own folder, with the stand-in for the GMC map server and radmon (stubs/)
+' as its http_proxy. The radmon password holds an ampersand, which the submission must escape.
 Public Class ProgramTests
     Implements IDisposable
 
