@@ -66,6 +66,7 @@ Public Class ProgramTests
         WaitFor(Function() IO.File.Exists(config))
         Threading.Thread.Sleep(500)
         program.Kill()
+        program.WaitForExit()
         Return XDocument.Load(config)
     End Function
 
